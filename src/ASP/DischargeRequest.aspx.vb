@@ -11,6 +11,7 @@ Namespace ASP
     ''' </summary>
     Public Class ns_dischargerequest_aspx
         Inherits Global.NS_DischargeRequest
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' These shared fields are filled by the first instance in the application domain and then
@@ -1099,7 +1100,7 @@ Namespace ASP
             Me.UpdatePanel1 = ctrl
             ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControl__control2))
             ctrl.ID = "UpdatePanel1"
-            CType(ctrl, IAttributeAccessor).SetAttribute("style", "height: 100%")
+            If TypeOf ctrl Is IAttributeAccessor Then CType(ctrl, IAttributeAccessor).SetAttribute("style", "height: 100%")
             Return ctrl
         End Function
 
