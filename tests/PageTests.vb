@@ -98,7 +98,7 @@ Public Class PageTests
         Assert.Contains(RequestButton, html)
         Assert.Contains("<option selected=""selected"" value=""R"">Recovered</option>", html)
         Assert.Equal("", Field(html, "lbl_DischargeReason").Trim())
-        Assert.Equal("N", New Cylaza.Sysatro.CAS.Domain.InPatientBLL().GetInPatientInfo(ipNo).Rows(0)("IPC_DICREQSTATUS"))
+        Assert.Equal("N", New InPatientBLL().GetInPatientInfo(ipNo).Rows(0)("IPC_DICREQSTATUS"))
     End Sub
 
     <Fact>
@@ -144,7 +144,7 @@ Public Class PageTests
         Dim discharged As String = NewInPatient()
         Run("UPDATE admissions SET ipc_status = 'D' WHERE ip_no = @p0", discharged)
         Assert.Contains("ShowError('Warning','Patient already Discharged')", New PageVisit(discharged).Request())
-        Assert.Equal(0, New Cylaza.Sysatro.CAS.Domain.InPatientBLL().DischargeDetail(discharged).Rows.Count)
+        Assert.Equal(0, New InPatientBLL().DischargeDetail(discharged).Rows.Count)
     End Sub
 
 End Class
