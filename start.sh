@@ -11,9 +11,14 @@ if ! dpkg -s $packages > /dev/null 2>&1; then
     DEBIAN_FRONTEND=noninteractive apt-get install -y -q $packages
 fi
 
-# PostgreSQL: a fresh "ward" database with the schema and the sample data.
-read -r pg_version pg_cluster _ < <(pg_lsclusters -h)
-pg_ctlcluster "$pg_version" "$pg_cluster" status > /dev/null || pg_ctlcluster "$pg_version" "$pg_cluster" start
+# PostgreSQL: the machine's cluster, started unless it answers, and a fresh "ward" database with
+# the schema and the sample data. A machine stopped without a shutdown leaves its pid file behind,
+# which can name a live process and so pass for a running server: it goes when nothing answers.
+read -r pg_version pg_cluster _ _ _ pg_data _ < <(pg_lsclusters -h)
+if [ "$(pg_isready -h 127.0.0.1 > /dev/null; echo $?)" = 2 ]; then
+    rm -f "$pg_data/postmaster.pid"
+    pg_ctlcluster "$pg_version" "$pg_cluster" start
+fi
 runuser -u postgres -- psql -q -v ON_ERROR_STOP=1 <<'SQL'
 DROP DATABASE IF EXISTS ward WITH (FORCE);
 DROP ROLE IF EXISTS ward;
