@@ -48,7 +48,8 @@ Public Class PageTests
     <Fact>
     Public Sub OpensInRequestModeWithThePatientsDetails()
         Dim ipNo As String = NewInPatient()
-        Dim html As String = New PageVisit(ipNo).Html
+        Dim html As String = New PageVisit(ipNo, "&AdmitDate=13/12/2026").Html
+        Assert.Contains("'&DoCode=' + 'D001' + '&AdmitDate=' + '13/12/2026';", html)
         Assert.Equal({"PT-" & ipNo, ipNo, "Dr. Test Doctor " & ipNo, "13/12/2026 09:30:00 AM", "NS-Test", "Test Ward", "", "B-1"},
                      {"divLbl_pId", "divLbl_IpNo", "divLbl_DocName", "divLbl_AdmitDate", "divLbl_NursingStation", "divLbl_RoomType", "Div_Room", "divLbl_BedNo"}.Select(Function(id) Field(html, id)))
         Assert.Contains(">Test Patient,    <span>F/3Y 12D</span></div>", html)

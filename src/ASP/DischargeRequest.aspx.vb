@@ -1157,7 +1157,7 @@ Namespace ASP
             __w.Write("' + '&DoCode=' + '")
             __w.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("DoCode")))
             __w.Write("' + '&AdmitDate=' + '")
-            __w.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("DoCode")))
+            __w.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("AdmitDate")))
             Me.WriteUTF8ResourceString(__w, 11491, 8918, True)
             ' Controls(0) is the form, the only child that __BuildControlTree adds. Rendering by
             ' index depends on the form staying the first child.
@@ -1174,8 +1174,8 @@ Namespace ASP
             Me.__BuildControlTree(Me)
             Me.AddWrappedFileDependencies(ns_dischargerequest_aspx.__fileDependencies)
             ' ValidateInput turns on request validation. Form, query-string and cookie values read
-            ' afterwards are checked, including Pt_No, IpNo and DoCode during rendering. A value
-            ' that looks like markup raises HttpRequestValidationException.
+            ' afterwards are checked, including Pt_No, IpNo, DoCode and AdmitDate during rendering.
+            ' A value that looks like markup raises HttpRequestValidationException.
             Me.Request.ValidateInput()
         End Sub
 
