@@ -37,8 +37,8 @@ Partial Class NS_DischargeRequest
         If Request("ChkDynForm") = "Y" And Request("FormCode") <> "" Then
             Dim FormCode As String = Request("FormCode")
             Dim IpNo As String = Request("IpNo")
-            Dim Sucesss As Boolean = objMandatPage.ValidateMandatoryPages(FormCode, IpNo, "IP")
-            If Not Sucesss Then
+            Dim Success As Boolean = objMandatPage.ValidateMandatoryPages(FormCode, IpNo, "IP")
+            If Not Success Then
                 objGenFun.RunScript(Me, "ShowError('Warning','Prepare discharge checklist and try again');", False)
                 objGenFun.RunScript(Me, "DivAccordion();", False)
                 Exit Sub
@@ -49,8 +49,8 @@ Partial Class NS_DischargeRequest
         If txtChangeEvent.Value = "ReqDis" Then
 
             ' True only when the request was saved.
-            Dim blnisExpired As Boolean = Me.RequestDischarge()
-            If blnisExpired = True Then
+            Dim blnIsSaved As Boolean = Me.RequestDischarge()
+            If blnIsSaved = True Then
                 Dim scriptstr As String
 
                 scriptstr = " $('#SaveButton').attr('disabled', 'disabled');"
