@@ -156,8 +156,7 @@ Partial Class NS_DischargeRequest
             divLbl_pId.InnerText = Request.QueryString("Pt_No").ToString()
             divLbl_IpNo.InnerText = Request.QueryString("IpNo").ToString()
 
-            Dim obj As New GenFunction
-            divLbl_AdmitDate.InnerText = obj.GetDateString(dtblInpat.Rows(0)("AdmitDate"), "dd/MM/yyyy hh:mm:ss tt")
+            divLbl_AdmitDate.InnerText = objGenFun.GetDateString(dtblInpat.Rows(0)("AdmitDate"), "dd/MM/yyyy hh:mm:ss tt")
             Dim strAge As String = "<span>"
             ' Gender and name are HTML-encoded because they go into InnerHtml. For example, "F",
             ' YearAge 3, MonthAge 0 and DayAge 12 give "F/3Y 12D".
